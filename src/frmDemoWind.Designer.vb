@@ -73,6 +73,7 @@ Partial Class frmDemoWind
         '
         'SerialPort1
         '
+        Me.SerialPort1.PortName = Global.DemoWindCD.My.MySettings.Default.PortName
         Me.SerialPort1.ReadTimeout = 500
         Me.SerialPort1.WriteTimeout = 500
         '

@@ -7,7 +7,7 @@ Public Class frmDemoWind
     End Sub
 
     Private Sub frmDemoWind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Throws if the designer-default port is missing or busy, failing the form load.
+        ' Throws if the port named by the PortName setting is missing or busy, failing the form load.
         SerialPort1.Open()
         If SerialPort1.IsOpen Then
             ListBox1.Items.Add("Impressora conectada na " & SerialPort1.PortName)
