@@ -9,9 +9,9 @@ Public Class frmDemoWindTests
     Private Shared ReadOnly PrinterPort As String = Environment.GetEnvironmentVariable("PRINTER_PORT")
     Private Shared ReadOnly PrinterOut As String = Environment.GetEnvironmentVariable("PRINTER_OUT")
 
-    Private Shared Function ShowForm(ByVal portName As String) As frmDemoWind
+    Private Shared Function ShowForm() As frmDemoWind
         Dim form As New frmDemoWind
-        form.SerialPort1.PortName = portName
+        form.SerialPort1.PortName = PrinterPort
         form.Show()
         Return form
     End Function
@@ -28,7 +28,7 @@ Public Class frmDemoWindTests
 
     <Fact>
     Public Sub Start_OpensThePortAndListsIt()
-        Dim form As frmDemoWind = ShowForm(PrinterPort)
+        Dim form As frmDemoWind = ShowForm()
         Assert.True(form.SerialPort1.IsOpen)
         Assert.Equal("Impressora conectada na " & PrinterPort, form.ListBox1.Items(0))
         form.Close()
@@ -54,7 +54,7 @@ Public Class frmDemoWindTests
 
     <Fact>
     Public Sub Imprimir_SendsTheTextWithCrLfAndListsIt()
-        Dim form As frmDemoWind = ShowForm(PrinterPort)
+        Dim form As frmDemoWind = ShowForm()
         form.TextBox1.Text = "Cupom " & Guid.NewGuid().ToString()
         form.btnPrint.PerformClick()
         Assert.True(Received(form.TextBox1.Text & vbCrLf))
@@ -64,7 +64,7 @@ Public Class frmDemoWindTests
 
     <Fact>
     Public Sub Gaveta_SendsEscVLessThanAndListsIt()
-        Dim form As frmDemoWind = ShowForm(PrinterPort)
+        Dim form As frmDemoWind = ShowForm()
         form.Button2.PerformClick()
         Assert.True(Received(ChrW(27) & "v<"))
         Assert.Equal("Comando Abrir Gaveta enviado", form.ListBox1.Items(1))
@@ -73,7 +73,7 @@ Public Class frmDemoWindTests
 
     <Fact>
     Public Sub Closing_ClosesThePort()
-        Dim form As frmDemoWind = ShowForm(PrinterPort)
+        Dim form As frmDemoWind = ShowForm()
         Dim openWhenClosed As Boolean = True
         AddHandler form.FormClosed, Sub() openWhenClosed = form.SerialPort1.IsOpen
         form.Close()
