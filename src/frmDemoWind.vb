@@ -7,24 +7,36 @@ Public Class frmDemoWind
     End Sub
 
     Private Sub frmDemoWind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Throws if the port named by the PortName setting is missing or busy, failing the form load.
-        SerialPort1.Open()
+        ' Code page 850, the printer's character table, holds the Portuguese accented letters; the
+        ' default ASCII would send them as '?'.
+        SerialPort1.Encoding = System.Text.Encoding.GetEncoding(850)
+        Try
+            SerialPort1.Open()
+        Catch ex As Exception
+            ListBox1.Items.Add("Não foi possível abrir a porta " & SerialPort1.PortName & ": " & ex.Message)
+        End Try
         If SerialPort1.IsOpen Then
             ListBox1.Items.Add("Impressora conectada na " & SerialPort1.PortName)
         End If
     End Sub
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
-        ' Default ASCII encoding sends accented characters as '?'; Write throws after the 500 ms
-        ' timeout.
-        SerialPort1.Write(TextBox1.Text & vbCrLf)
-        ListBox1.Items.Add("Texto enviado para impressora: " & TextBox1.Text)
+        Try
+            SerialPort1.Write(TextBox1.Text & vbCrLf)
+            ListBox1.Items.Add("Texto enviado para impressora: " & TextBox1.Text)
+        Catch ex As Exception
+            ListBox1.Items.Add("Erro ao enviar texto para impressora: " & ex.Message)
+        End Try
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim aux As String
         aux = Chr(27) & "v" & Chr(60)
-        SerialPort1.Write(aux)
-        ListBox1.Items.Add("Comando Abrir Gaveta enviado")
+        Try
+            SerialPort1.Write(aux)
+            ListBox1.Items.Add("Comando Abrir Gaveta enviado")
+        Catch ex As Exception
+            ListBox1.Items.Add("Erro ao enviar comando Abrir Gaveta: " & ex.Message)
+        End Try
     End Sub
 End Class

@@ -16,11 +16,11 @@ Public Class frmDemoWindTests
         Return form
     End Function
 
-    ' Waits up to five seconds for the stand-in to receive expected.
+    ' Waits up to five seconds for the stand-in to receive expected, in the printer's code page 850.
     Private Shared Function Received(ByVal expected As String) As Boolean
         Dim deadline As Date = Date.Now.AddSeconds(5)
         Do
-            If File.ReadAllText(PrinterOut).Contains(expected) Then Return True
+            If File.ReadAllText(PrinterOut, Text.Encoding.GetEncoding(850)).Contains(expected) Then Return True
             Threading.Thread.Sleep(50)
         Loop While Date.Now < deadline
         Return False
@@ -35,7 +35,7 @@ Public Class frmDemoWindTests
     End Sub
 
     <Fact>
-    Public Sub Start_ThrowsWhenThePortIsMissing()
+    Public Sub MissingPort_IsListedAndTheButtonsListTheirErrors()
         ' Mono's Form hands an exception from Load to Application.ThreadException.
         Dim thrown As Exception = Nothing
         Dim handler As Threading.ThreadExceptionEventHandler = Sub(sender, e) thrown = e.Exception
@@ -47,15 +47,20 @@ Public Class frmDemoWindTests
         Finally
             RemoveHandler Application.ThreadException, handler
         End Try
-        Assert.IsAssignableFrom(Of IOException)(thrown)
-        Assert.Equal(0, form.ListBox1.Items.Count)
-        form.Dispose()
+        Assert.Null(thrown)
+        form.btnPrint.PerformClick()
+        form.Button2.PerformClick()
+        Assert.Equal(3, form.ListBox1.Items.Count)
+        Assert.StartsWith("Não foi possível abrir a porta " & PrinterPort & "-missing: ", form.ListBox1.Items(0))
+        Assert.StartsWith("Erro ao enviar texto para impressora: ", form.ListBox1.Items(1))
+        Assert.StartsWith("Erro ao enviar comando Abrir Gaveta: ", form.ListBox1.Items(2))
+        form.Close()
     End Sub
 
     <Fact>
     Public Sub Imprimir_SendsTheTextWithCrLfAndListsIt()
         Dim form As frmDemoWind = ShowForm()
-        form.TextBox1.Text = "Cupom " & Guid.NewGuid().ToString()
+        form.TextBox1.Text = "Cupom de impressão " & Guid.NewGuid().ToString()
         form.btnPrint.PerformClick()
         Assert.True(Received(form.TextBox1.Text & vbCrLf))
         Assert.Equal("Texto enviado para impressora: " & form.TextBox1.Text, form.ListBox1.Items(1))
