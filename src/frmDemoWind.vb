@@ -30,10 +30,8 @@ Public Class frmDemoWind
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim aux As String
-        aux = Chr(27) & "v" & Chr(60)
         Try
-            SerialPort1.Write(aux)
+            SerialPort1.Write(Chr(27) & "v" & Chr(60))
             ListBox1.Items.Add("Comando Abrir Gaveta enviado")
         Catch ex As Exception
             ListBox1.Items.Add("Erro ao enviar comando Abrir Gaveta: " & ex.Message)
